@@ -152,7 +152,7 @@ SetBytes_Error:
 
     End Sub
 
-    Private Sub NotifyIcon1_Click(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles NotifyIcon1.Click
+    Private Sub NotifyIcon1_Click(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles NotifyIcon1.MouseClick
         If e.Button = Windows.Forms.MouseButtons.Left Then
             ' Show form if it is hidden.
             Me.Show()
@@ -266,7 +266,7 @@ SetBytes_Error:
         End If
     End Sub
     Public Sub UpdateUI()
-        lbCounter.Text = "Counting since: " & My.Settings.reset
+        lbCounter.Text = "Counting since: " & Split(My.Settings.reset, " ")(0)
         lbAS.Text = "Sent: " & SetBytes(abytessent)
         lbAR.Text = "Received: " & SetBytes(abytesrecvd)
     End Sub

@@ -7,16 +7,16 @@ Public Module ExitChild
 
     Public Function Main(ByVal args As String()) As Integer
         If args.Length = 0 Then
-            Dim f As Form1 = StartForm1()
-            Console.WriteLine(f.Left & " " & f.Top & " " & f.lbAR.Text)
+            WithForm1(Sub(f, seen) Console.WriteLine(f.Left & " " & f.Top & " " & f.abytesrecvd))
             Return 0
         End If
         SavedSettings(0, 0, Date.Now.ToString)
-        Dim started As Form1 = StartForm1()
-        started.Left = args(0)
-        started.Top = args(1)
-        started.abytesrecvd = args(2)
-        started.ExitToolStripMenuItem.PerformClick()
+        WithForm1(Sub(f, seen)
+                      f.Left = args(0)
+                      f.Top = args(1)
+                      f.abytesrecvd = args(2)
+                      f.ExitToolStripMenuItem.PerformClick()
+                  End Sub)
         Return 3
     End Function
 

@@ -25,14 +25,19 @@ Public Module Harness
         MySettings.Default.Save()
     End Sub
 
-    Public Function StartForm1() As Form1
-        MyProject.Forms.Form1.Show()
-        Return MyProject.Forms.Form1
-    End Function
-
-    Public Sub CloseForm1()
-        MyProject.Forms.Form1.NotifyIcon1.Visible = False
-        MyProject.Forms.Form1 = Nothing
+    ''' <summary>
+    ''' Shows Form1 as the application framework does, answering the dialogs its start opens with
+    ''' answers, runs act on it with those dialogs, then disposes it. Mono's tray icon is hidden
+    ''' first, or its finalizer fails when the test domain unloads.
+    ''' </summary>
+    Public Sub WithForm1(ByVal act As Action(Of Form1, List(Of String)), ByVal ParamArray answers As String())
+        Try
+            Dim seen = Answering(Sub() MyProject.Forms.Form1.Show(), Nothing, answers)
+            act(MyProject.Forms.Form1, seen)
+        Finally
+            MyProject.Forms.Form1.NotifyIcon1.Visible = False
+            MyProject.Forms.Form1 = Nothing
+        End Try
     End Sub
 
     ''' <summary>

@@ -3,78 +3,58 @@ Imports System.Net.NetworkInformation
 ''' <summary>Issue "Build, start and keep the totals": start, monitoring, adapter choice, About.</summary>
 Public Class StartTests
 
-    Private Shared ReadOnly Loopback As Integer = Array.FindIndex(NetworkInterface.GetAllNetworkInterfaces(), Function(n) n.NetworkInterfaceType = NetworkInterfaceType.Loopback)
-
     <Fact>
     Public Sub FirstStartAsksForTheAdapterAndShowsItsCounters()
         ClearSettings()
-        Dim seen = Answering(Sub() StartForm1(), Sub(d) CType(d, Form3).lstAdapters.SelectedIndex = Loopback, "OK")
-        Try
-            Dim f As Form1 = MyProject.Forms.Form1
-            Assert.Equal({"Select Connection: Select the connection to monitor:"}, seen)
-            Assert.Equal(CStr(Loopback), MySettings.Default.adapter)
-            Assert.Equal("Counting since: " & Split(Date.Now.ToString, " ")(0), f.lbCounter.Text)
-            Assert.Matches("^Total: \d+ secs$", f.lbDateDiff.Text)
-            Dim counters = NextTick(f, Loopback)
-            Assert.Equal({"Sent: " & f.SetBytes(counters(0)), "Received: " & f.SetBytes(counters(1))}, {f.lbCS.Text, f.lbCR.Text})
-        Finally
-            CloseForm1()
-        End Try
+        WithForm1(Sub(f, seen)
+                      Assert.Equal({"Select Connection: Select the connection to monitor:"}, seen)
+                      Assert.Equal("0", MySettings.Default.adapter)
+                      Assert.Equal("Counting since: " & Split(Date.Now.ToString, " ")(0), f.lbCounter.Text)
+                      Assert.Matches("^Total: \d+ secs$", f.lbDateDiff.Text)
+                      Dim counters = NextTick(f, 0)
+                      Assert.Equal({"Sent: " & f.SetBytes(counters(0)), "Received: " & f.SetBytes(counters(1))}, {f.lbCS.Text, f.lbCR.Text})
+                  End Sub, "OK")
     End Sub
 
     <Fact>
     Public Sub TicksAddOnlyGrowthAndScaleTheElapsedTime()
         SavedSettings(0, 0, Date.Now.AddMinutes(-3).ToString)
-        MySettings.Default.adapter = Loopback
-        Dim f As Form1 = StartForm1()
-        Try
-            Dim counters = NextTick(f, Loopback)
-            f.bytesrecvd = counters(1) - 1000
-            f.abytesrecvd = 500
-            f.bytessent = counters(0) + 1000000000000.0
-            f.abytessent = 700
-            counters = NextTick(f, Loopback)
-            Assert.InRange(f.abytesrecvd, 1500, 1000000)
-            Assert.Equal(f.abytesrecvd, MySettings.Default.recvd)
-            Assert.Equal(700, f.abytessent)
-            Assert.InRange(f.bytessent, 0, counters(0))
-            Assert.Equal("Total: 3 mins", f.lbDateDiff.Text)
-            For Each elapsed In {New With {.Since = Date.Now.AddHours(-2), .Shown = "Total: 2 hours"}, New With {.Since = Date.Now.AddDays(-4), .Shown = "Total: 4 days"}}
-                MySettings.Default.reset = elapsed.Since.ToString
-                NextTick(f, Loopback)
-                Assert.Equal(elapsed.Shown, f.lbDateDiff.Text)
-            Next
-        Finally
-            CloseForm1()
-        End Try
+        WithForm1(Sub(f, seen)
+                      Dim counters = NextTick(f, 0)
+                      f.bytesrecvd = counters(1) - 1000
+                      f.abytesrecvd = 500
+                      f.bytessent = counters(0) + 1000000000000.0
+                      f.abytessent = 700
+                      counters = NextTick(f, 0)
+                      Assert.InRange(f.abytesrecvd, 1500, 1000000)
+                      Assert.Equal(f.abytesrecvd, MySettings.Default.recvd)
+                      Assert.Equal(700, f.abytessent)
+                      Assert.InRange(f.bytessent, 0, counters(0))
+                      Assert.Equal("Total: 3 mins", f.lbDateDiff.Text)
+                      For Each elapsed In {New With {.Since = Date.Now.AddHours(-2), .Shown = "Total: 2 hours"}, New With {.Since = Date.Now.AddDays(-4), .Shown = "Total: 4 days"}}
+                          MySettings.Default.reset = elapsed.Since.ToString
+                          NextTick(f, 0)
+                          Assert.Equal(elapsed.Shown, f.lbDateDiff.Text)
+                      Next
+                  End Sub)
     End Sub
 
     <Fact>
     Public Sub SelectConnectionSwitchesTheAdapterAndKeepsIt()
         SavedSettings(0, 0, Date.Now.ToString)
-        MySettings.Default.adapter = If(Loopback = 0, 1, 0)
-        Dim f As Form1 = StartForm1()
-        Try
-            Answering(Sub() f.SelectConnectionToolStripMenuItem.PerformClick(), Sub(d) CType(d, Form3).lstAdapters.SelectedIndex = Loopback, "OK")
-            Dim counters = NextTick(f, Loopback)
-            Assert.Equal("Received: " & f.SetBytes(counters(1)), f.lbCR.Text)
-            MySettings.Default.Reload()
-            Assert.Equal(CStr(Loopback), MySettings.Default.adapter)
-        Finally
-            CloseForm1()
-        End Try
+        WithForm1(Sub(f, seen)
+                      Answering(Sub() f.SelectConnectionToolStripMenuItem.PerformClick(), Sub(d) CType(d, Form3).lstAdapters.SelectedIndex = 1, "OK")
+                      Dim counters = NextTick(f, 1)
+                      Assert.Equal("Received: " & f.SetBytes(counters(1)), f.lbCR.Text)
+                      MySettings.Default.Reload()
+                      Assert.Equal("1", MySettings.Default.adapter)
+                  End Sub)
     End Sub
 
     <Fact>
     Public Sub AboutShowsTitleAndVersionAndCloses()
         SavedSettings(0, 0, Date.Now.ToString)
-        Dim f As Form1 = StartForm1()
-        Try
-            Dim seen = Answering(Sub() f.AboutToolStripMenuItem.PerformClick(), Nothing, "OK")
-            Assert.Equal({"About: Bandwidth Monitor Version 1.0.0.0"}, seen)
-        Finally
-            CloseForm1()
-        End Try
+        WithForm1(Sub(f, seen) Assert.Equal({"About: Bandwidth Monitor Version 1.0.0.0"}, Answering(Sub() f.AboutToolStripMenuItem.PerformClick(), Nothing, "OK")))
     End Sub
 
     <Fact>
@@ -85,16 +65,12 @@ Public Class StartTests
         MySettings.Default.yloc = 70
         MySettings.Default.Save()
         MySettings.Default.Reload()
-        Dim seen = Answering(Sub() StartForm1(), Nothing, "OK")
-        Dim f As Form1 = MyProject.Forms.Form1
-        Try
-            Assert.Empty(seen)
-            Assert.Equal({5120.0, 3072.0}, {f.abytesrecvd, f.abytessent})
-            Assert.Equal("Counting since: " & Split(since, " ")(0), f.lbCounter.Text)
-            Assert.Equal(New Drawing.Point(70, 40), f.Location)
-        Finally
-            CloseForm1()
-        End Try
+        WithForm1(Sub(f, seen)
+                      Assert.Empty(seen)
+                      Assert.Equal({5120.0, 3072.0}, {f.abytesrecvd, f.abytessent})
+                      Assert.Equal("Counting since: " & Split(since, " ")(0), f.lbCounter.Text)
+                      Assert.Equal(New Drawing.Point(70, 40), f.Location)
+                  End Sub, "OK")
     End Sub
 
 End Class

@@ -320,9 +320,12 @@ SetBytes_Error:
         updatefile.Close()
         Exit Sub
 CheckUpdate_Error:
+        ' The number is kept before the message box: a timer tick while it is open runs SetBytes,
+        ' whose On Error clears Err when it returns.
+        Dim errNumber As Integer = Err.Number
         MsgBox(Err.Description)
         ' Error number 5 also gets a connection hint after the raw description.
-        If Err.Number = "5" Then
+        If errNumber = "5" Then
             MsgBox("Check your connection or firewall")
         End If
     End Sub

@@ -42,7 +42,8 @@ Public Module Harness
 
     ''' <summary>
     ''' Lets the form run until its timer has ticked once, and returns the sent and received
-    ''' counters of the adapter as they were read right after that tick.
+    ''' counters of the adapter as they were read right after that tick (Nothing when it has not
+    ''' ticked within 10 seconds).
     ''' </summary>
     Public Function NextTick(ByVal f As Form1, ByVal adapter As Integer) As Long()
         Dim read As Long() = Nothing
@@ -51,7 +52,8 @@ Public Module Harness
                                           read = {stats.BytesSent, stats.BytesReceived}
                                       End Sub
         AddHandler f.Timer1.Tick, handler
-        Do While read Is Nothing
+        Dim stopAt As Date = Now.AddSeconds(10)
+        Do While read Is Nothing AndAlso Now < stopAt
             Application.DoEvents()
             Threading.Thread.Sleep(10)
         Loop
@@ -61,7 +63,8 @@ Public Module Harness
 
     ''' <summary>
     ''' Runs act. Each modal dialog that it opens is recorded as "title: text", handed to prepare,
-    ''' and closed with the first of its buttons whose caption is in answers.
+    ''' and closed with the first of its buttons whose caption is in answers (closed unanswered
+    ''' when it has none, so that a test fails instead of hanging).
     ''' </summary>
     Public Function Answering(ByVal act As Action, ByVal prepare As Action(Of Form), ByVal ParamArray answers As String()) As List(Of String)
         Dim seen As New List(Of String)
@@ -73,7 +76,8 @@ Public Module Harness
                                            answered = dialog
                                            seen.Add(dialog.Text & ": " & TextOf(dialog))
                                            If prepare IsNot Nothing Then prepare(dialog)
-                                           Buttons(dialog).First(Function(b) answers.Contains(b.Text.Replace("&", ""))).PerformClick()
+                                           Dim answer As Button = Buttons(dialog).FirstOrDefault(Function(b) answers.Contains(b.Text.Replace("&", "")))
+                                           If answer Is Nothing Then dialog.Close() Else answer.PerformClick()
                                        ElseIf Not dialog.Visible AndAlso dialog Is answered Then
                                            answered = Nothing
                                        End If

@@ -103,10 +103,11 @@ Public Class WindowTests
         Dim start As New ProcessStartInfo("mono", """" & New Uri(GetType(ExitChild).Assembly.CodeBase).LocalPath & """ " & args) With {.UseShellExecute = False, .RedirectStandardOutput = True}
         start.EnvironmentVariables("HOME") = home
         Using child As Process = Process.Start(start)
-            Dim output As String = child.StandardOutput.ReadToEnd()
-            Assert.True(child.WaitForExit(60000))
+            Dim exited As Boolean = child.WaitForExit(60000)
+            If Not exited Then child.Kill()
+            Assert.True(exited)
             Assert.Equal(0, child.ExitCode)
-            Return output
+            Return child.StandardOutput.ReadToEnd()
         End Using
     End Function
 

@@ -41,13 +41,17 @@ Public Class StartTests
 
     <Fact>
     Public Sub SelectConnectionSwitchesTheAdapterAndKeepsIt()
+        Dim target As Integer = Array.FindLastIndex(NetworkInterface.GetAllNetworkInterfaces(), Function(n) n.GetIPv4Statistics.BytesReceived > 0)
         SavedSettings(0, 0, Date.Now.ToString)
+        MySettings.Default.adapter = If(target = 0, 1, 0)
         WithForm1(Sub(f, seen)
-                      Answering(Sub() f.SelectConnectionToolStripMenuItem.PerformClick(), Sub(d) CType(d, Form3).lstAdapters.SelectedIndex = 1, "OK")
-                      Dim counters = NextTick(f, 1)
+                      f.bytesrecvd = 0
+                      Answering(Sub() f.SelectConnectionToolStripMenuItem.PerformClick(), Sub(d) CType(d, Form3).lstAdapters.SelectedIndex = target, "OK")
+                      Dim counters = NextTick(f, target)
                       Assert.Equal("Received: " & f.SetBytes(counters(1)), f.lbCR.Text)
+                      Assert.InRange(f.abytesrecvd, 0, counters(1) - 1)
                       MySettings.Default.Reload()
-                      Assert.Equal("1", MySettings.Default.adapter)
+                      Assert.Equal(CStr(target), MySettings.Default.adapter)
                   End Sub)
     End Sub
 

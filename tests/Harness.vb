@@ -99,7 +99,7 @@ Public Module Harness
         Return String.Join(" ", dialog.Controls.OfType(Of Label)().Select(Function(l) l.Text))
     End Function
 
-    Public Function Buttons(ByVal parent As Control) As IEnumerable(Of Button)
+    Private Function Buttons(ByVal parent As Control) As IEnumerable(Of Button)
         Return parent.Controls.OfType(Of Button)().Concat(parent.Controls.Cast(Of Control)().SelectMany(Function(c) Buttons(c)))
     End Function
 

@@ -224,19 +224,28 @@ SetBytes_Error:
         If OpenFileDialog1.ShowDialog = DialogResult.OK Then
 
             Dim importmenufile As XmlTextReader = New XmlTextReader(OpenFileDialog1.FileName)
-            importmenufile.DtdProcessing = DtdProcessing.Ignore
-            importmenufile.ReadStartElement("Stats")
+            Try
+                importmenufile.DtdProcessing = DtdProcessing.Ignore
+                importmenufile.ReadStartElement("Stats")
 
-            ' ReadElementString reads in document order. The file must hold Received, Sent and
-            ' Date in that order under Stats, as the export writes them.
-            My.Settings.recvd = importmenufile.ReadElementString("Received")
-            My.Settings.sent = importmenufile.ReadElementString("Sent")
-            My.Settings.reset = importmenufile.ReadElementString("Date")
-            MsgBox("Import completed", MsgBoxStyle.Information, "Import")
-            My.Settings.Save()
-            abytesrecvd = My.Settings.recvd
-            abytessent = My.Settings.sent
-            importmenufile.Close()
+                ' ReadElementString reads in document order. The file must hold Received, Sent and
+                ' Date in that order under Stats, as the export writes them. The date must convert,
+                ' as every tick and start reads it back with CDate.
+                My.Settings.recvd = importmenufile.ReadElementString("Received")
+                My.Settings.sent = importmenufile.ReadElementString("Sent")
+                My.Settings.reset = CDate(importmenufile.ReadElementString("Date"))
+                MsgBox("Import completed", MsgBoxStyle.Information, "Import")
+                My.Settings.Save()
+                abytesrecvd = My.Settings.recvd
+                abytessent = My.Settings.sent
+            Catch ex As Exception
+                ' A file that cannot be read changes no total, and counting goes on below.
+                My.Settings.recvd = abytesrecvd
+                My.Settings.sent = abytessent
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Import")
+            Finally
+                importmenufile.Close()
+            End Try
 
 
         End If

@@ -74,6 +74,18 @@ Public Class WindowTests
                       Assert.Equal({5120.0, 3072.0, 5120.0, 3072.0}, {f.abytesrecvd, f.abytessent, MySettings.Default.recvd, MySettings.Default.sent})
                       Assert.Equal({"Received: 5.00 KB", "Counting since: " & Split(since, " ")(0)}, {f.lbAR.Text, f.lbCounter.Text})
                       Assert.True(f.Timer1.Enabled)
+                      ' A file that lacks an element, or whose date does not convert, is refused
+                      ' and closed, and counting goes on.
+                      For Each bad As String In {"<Stats><Received>12</Received></Stats>", "<Stats><Received>12</Received><Sent>5</Sent><Date>noon</Date></Stats>"}
+                          IO.File.WriteAllText(file, bad)
+                          Dim refused = Answering(Sub() f.ImportStatisticsToolStripMenuItem.PerformClick(), Nothing, "Open", "OK")
+                          Assert.Equal(2, refused.Count)
+                          Assert.NotEqual("Import: Import completed", refused(1))
+                          Assert.Equal({5120.0, 3072.0, 5120.0, 3072.0}, {f.abytesrecvd, f.abytessent, MySettings.Default.recvd, MySettings.Default.sent})
+                          Assert.Equal(since, MySettings.Default.reset)
+                          Assert.True(f.Timer1.Enabled)
+                          IO.File.Open(file, IO.FileMode.Open, IO.FileAccess.ReadWrite, IO.FileShare.None).Dispose()
+                      Next
                   End Sub)
     End Sub
 

@@ -72,10 +72,15 @@ SetBytes_Error:
 
 
     ''' <summary>
-    ''' Closing only hides the window. lbmin is a hidden flag that starts at "0", so the balloon
+    ''' The user's own close only hides the window; shutdown, logoff and other closes end the
+    ''' program after saving the totals. lbmin is a hidden flag that starts at "0", so the balloon
     ''' appears only on the first hide of each run.
     ''' </summary>
     Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason <> CloseReason.UserClosing Then
+            My.Settings.Save()
+            Exit Sub
+        End If
         e.Cancel = True
         Me.Hide()
         If lbmin.Text = "0" Then

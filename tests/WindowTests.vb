@@ -14,6 +14,12 @@ Public Class WindowTests
                       f.Close()
                       Assert.Equal({False, False}, {f.Visible, f.IsDisposed})
                       Assert.Equal(1, balloons)
+                      ' Shutdown is let through, and the totals that ticks have gathered are saved.
+                      MySettings.Default.recvd = 4096
+                      Dim shutdown As New FormClosingEventArgs(CloseReason.WindowsShutDown, False)
+                      GetType(Form).GetMethod("OnFormClosing", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {shutdown})
+                      MySettings.Default.Reload()
+                      Assert.Equal({False, 4096.0}, {shutdown.Cancel, MySettings.Default.recvd})
                   End Sub)
     End Sub
 

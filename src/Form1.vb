@@ -296,7 +296,7 @@ SetBytes_Error:
         updatefile.ReadStartElement("Program")
         Dim programName As String
         Dim strVersion As String
-        Dim newver, oldver As String
+        Dim newver, oldver As Double
         Dim usplit, osplit As String()
 
         programName = updatefile.ReadElementString("Name")
@@ -313,8 +313,8 @@ SetBytes_Error:
         osplit(1) = osplit(1) * ((256 ^ 2))
         osplit(2) = osplit(2) * (256 ^ 1)
 
-        newver = usplit(0) & usplit(1) & usplit(2) & usplit(3)
-        oldver = osplit(0) & osplit(1) & osplit(2) & osplit(3)
+        newver = CDbl(usplit(0)) + CDbl(usplit(1)) + CDbl(usplit(2)) + CDbl(usplit(3))
+        oldver = CDbl(osplit(0)) + CDbl(osplit(1)) + CDbl(osplit(2)) + CDbl(osplit(3))
 
         If newver > oldver Then
             Dim msgr As New MsgBoxResult

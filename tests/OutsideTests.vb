@@ -64,6 +64,8 @@ Public Class OutsideTests
         Dim url As String = Opened(Sub() seen = CheckForUpdate("1.0.0.1", "Yes"))
         Assert.Equal({"Update available: An update is available.  New version: 1.0.0.1" & vbCrLf & Served.Element("Changes").Value & vbCrLf & vbCrLf & "Would you like to update?"}, seen)
         Assert.Equal(Served.Element("URL").Value, url)
+        ' A major part whose weighted value has more digits than the program's own is still newer.
+        Assert.StartsWith("Update available: An update is available.  New version: 6.0.0.0", CheckForUpdate("6.0.0.0", "No").Single())
     End Sub
 
     <Fact>

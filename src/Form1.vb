@@ -342,6 +342,7 @@ CheckUpdate_Error:
         If errNumber = "5" Then
             MsgBox("Check your connection or firewall")
         End If
+        updatefile.Close()
     End Sub
 
 End Class

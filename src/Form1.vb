@@ -41,10 +41,10 @@ Public Class Form1
         End If
         ' The session labels show the adapter's own counters, not the delta since this program
         ' started.
-        lbCS.Text = "Sent: " & SetBytes(FC2.BytesSent)
-        lbCR.Text = "Received: " & SetBytes(FC2.BytesReceived)
-        lbAS.Text = "Sent: " & SetBytes(abytessent)
-        lbAR.Text = "Received: " & SetBytes(abytesrecvd)
+        lbCS.Text = "Sent: " & FormatBytes(FC2.BytesSent)
+        lbCR.Text = "Received: " & FormatBytes(FC2.BytesReceived)
+        lbAS.Text = "Sent: " & FormatBytes(abytessent)
+        lbAR.Text = "Received: " & FormatBytes(abytesrecvd)
         UpdateUI()
         cuCount()
 
@@ -53,21 +53,21 @@ Public Class Form1
     ''' Scales by 1024 per unit, so 1572864 gives "1.50 MB". Bytes is untyped, and any conversion
     ''' error yields "0 Bytes".
     ''' </summary>
-    Public Function SetBytes(ByVal Bytes) As String
-        SetBytes = ""
-        On Error GoTo SetBytes_Error
+    Public Function FormatBytes(ByVal Bytes) As String
+        FormatBytes = ""
+        On Error GoTo FormatBytes_Error
         If Bytes >= 1073741824 Then
-            SetBytes = Format((((Bytes / 1024) / 1024) / 1024), "#0.00") & " GB"
+            FormatBytes = Format((((Bytes / 1024) / 1024) / 1024), "#0.00") & " GB"
         ElseIf Bytes >= 1048576 Then
-            SetBytes = Format(((Bytes / 1024) / 1024), "#0.00") & " MB"
+            FormatBytes = Format(((Bytes / 1024) / 1024), "#0.00") & " MB"
         ElseIf Bytes >= 1024 Then
-            SetBytes = Format((Bytes / 1024), "#0.00") & " KB"
+            FormatBytes = Format((Bytes / 1024), "#0.00") & " KB"
         ElseIf Bytes < 1024 Then
-            SetBytes = Fix(Bytes) & " Bytes"
+            FormatBytes = Fix(Bytes) & " Bytes"
         End If
         Exit Function
-SetBytes_Error:
-        SetBytes = "0 Bytes"
+FormatBytes_Error:
+        FormatBytes = "0 Bytes"
     End Function
 
 
@@ -281,8 +281,8 @@ SetBytes_Error:
     End Sub
     Public Sub UpdateUI()
         lbCounter.Text = "Counting since: " & Split(My.Settings.reset, " ")(0)
-        lbAS.Text = "Sent: " & SetBytes(abytessent)
-        lbAR.Text = "Received: " & SetBytes(abytesrecvd)
+        lbAS.Text = "Sent: " & FormatBytes(abytessent)
+        lbAR.Text = "Received: " & FormatBytes(abytesrecvd)
     End Sub
 
     Private Sub ToolStripMenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem5.Click
@@ -334,7 +334,7 @@ SetBytes_Error:
         updatefile.Close()
         Exit Sub
 CheckUpdate_Error:
-        ' The number is kept before the message box: a timer tick while it is open runs SetBytes,
+        ' The number is kept before the message box: a timer tick while it is open runs FormatBytes,
         ' whose On Error clears Err when it returns.
         Dim errNumber As Integer = Err.Number
         MsgBox(Err.Description)

@@ -12,7 +12,7 @@ Public Class StartTests
                       Assert.Equal("Counting since: " & Split(Date.Now.ToString, " ")(0), f.lbCounter.Text)
                       Assert.Matches("^Total: \d+ secs$", f.lbDateDiff.Text)
                       Dim counters = NextTick(f, 0)
-                      Assert.Equal({"Sent: " & f.SetBytes(counters(0)), "Received: " & f.SetBytes(counters(1))}, {f.lbCS.Text, f.lbCR.Text})
+                      Assert.Equal({"Sent: " & f.FormatBytes(counters(0)), "Received: " & f.FormatBytes(counters(1))}, {f.lbCS.Text, f.lbCR.Text})
                   End Sub, "OK")
     End Sub
 
@@ -48,7 +48,7 @@ Public Class StartTests
                       f.bytesrecvd = 0
                       Answering(Sub() f.SelectConnectionToolStripMenuItem.PerformClick(), Sub(d) CType(d, Form3).lstAdapters.SelectedIndex = target, "OK")
                       Dim counters = NextTick(f, target)
-                      Assert.Equal("Received: " & f.SetBytes(counters(1)), f.lbCR.Text)
+                      Assert.Equal("Received: " & f.FormatBytes(counters(1)), f.lbCR.Text)
                       Assert.InRange(f.abytesrecvd, 0, counters(1) - 1)
                       MySettings.Default.Reload()
                       Assert.Equal(CStr(target), MySettings.Default.adapter)

@@ -46,7 +46,7 @@ Public Class Form1
         lbAS.Text = "Sent: " & FormatBytes(abytessent)
         lbAR.Text = "Received: " & FormatBytes(abytesrecvd)
         UpdateUI()
-        cuCount()
+        UpdateDateDiff()
 
     End Sub
     ''' <summary>
@@ -119,7 +119,7 @@ FormatBytes_Error:
         ' both places must change together.
         Me.Left = My.Settings.yloc
         Me.Top = My.Settings.xloc
-        cuCount()
+        UpdateDateDiff()
         lbCounter.Text = "Counting since: " & Split(My.Settings.reset, " ")(0)
         Timer1.Enabled = True
         NotifyIcon1.Visible = True
@@ -131,7 +131,7 @@ FormatBytes_Error:
     ''' Shows elapsed time since the reset date in the largest unit that reaches 1. A reset date
     ''' later than now falls through to a negative seconds count.
     ''' </summary>
-    Private Sub cuCount()
+    Private Sub UpdateDateDiff()
         Dim d1 As DateTime = CDate(My.Settings.reset)
         Dim d2 As DateTime = System.DateTime.Now
         Dim dresult As Long = DateDiff(DateInterval.Day, d1, d2)

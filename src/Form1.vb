@@ -16,33 +16,33 @@ Public Class Form1
     Public bytesrecvd As Double
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        Dim fc As NetworkInterface() = NetworkInterface.GetAllNetworkInterfaces()
+        Dim interfaces As NetworkInterface() = NetworkInterface.GetAllNetworkInterfaces()
 
         ' The stored adapter value is used as an index into this array, so it must match a
         ' position in the order GetAllNetworkInterfaces returns.
-        Dim FC2 As IPv4InterfaceStatistics = fc(My.Settings.adapter).GetIPv4Statistics
+        Dim stats As IPv4InterfaceStatistics = interfaces(My.Settings.adapter).GetIPv4Statistics
         ' Only growth is added to the total. If the counter drops, the baseline is resynced with
         ' nothing added, so a total never goes down. For example, a baseline of 5000 and a reading
         ' of 7000 adds 2000.
-        If FC2.BytesReceived > bytesrecvd Then
-            abytesrecvd = FC2.BytesReceived - bytesrecvd + abytesrecvd
+        If stats.BytesReceived > bytesrecvd Then
+            abytesrecvd = stats.BytesReceived - bytesrecvd + abytesrecvd
             My.Settings.recvd = abytesrecvd
-            bytesrecvd = FC2.BytesReceived
+            bytesrecvd = stats.BytesReceived
         Else
-            bytesrecvd = FC2.BytesReceived
+            bytesrecvd = stats.BytesReceived
         End If
 
-        If FC2.BytesSent > bytessent Then
-            abytessent = FC2.BytesSent - bytessent + abytessent
+        If stats.BytesSent > bytessent Then
+            abytessent = stats.BytesSent - bytessent + abytessent
             My.Settings.sent = abytessent
-            bytessent = FC2.BytesSent
+            bytessent = stats.BytesSent
         Else
-            bytessent = FC2.BytesSent
+            bytessent = stats.BytesSent
         End If
         ' The session labels show the adapter's own counters, not the delta since this program
         ' started.
-        lbCS.Text = "Sent: " & FormatBytes(FC2.BytesSent)
-        lbCR.Text = "Received: " & FormatBytes(FC2.BytesReceived)
+        lbCS.Text = "Sent: " & FormatBytes(stats.BytesSent)
+        lbCR.Text = "Received: " & FormatBytes(stats.BytesReceived)
         lbAS.Text = "Sent: " & FormatBytes(abytessent)
         lbAR.Text = "Received: " & FormatBytes(abytesrecvd)
         UpdateUI()
@@ -98,13 +98,13 @@ FormatBytes_Error:
         If My.Settings.adapter = "" Then
             Form3.ShowDialog()
         End If
-        Dim fc As NetworkInterface() = NetworkInterface.GetAllNetworkInterfaces()
-        Dim FC2 As IPv4InterfaceStatistics = fc(My.Settings.adapter).GetIPv4Statistics
+        Dim interfaces As NetworkInterface() = NetworkInterface.GetAllNetworkInterfaces()
+        Dim stats As IPv4InterfaceStatistics = interfaces(My.Settings.adapter).GetIPv4Statistics
         ' The baselines start at the current counters, so the first tick counts only traffic since
         ' launch.
-        bytesrecvd = FC2.BytesReceived
+        bytesrecvd = stats.BytesReceived
         abytesrecvd = My.Settings.recvd
-        bytessent = FC2.BytesSent
+        bytessent = stats.BytesSent
         abytessent = My.Settings.sent
         ' An empty reset date means first run. It sets the default position, the start date and
         ' zeroed totals.

@@ -23,9 +23,9 @@ Public Class Form3
     ''' </summary>
     Private Sub Form3_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         My.Settings.adapter = lstAdapters.SelectedIndex
-        Dim FC2 As IPv4InterfaceStatistics = NetworkInterface.GetAllNetworkInterfaces()(lstAdapters.SelectedIndex).GetIPv4Statistics
-        Form1.bytesrecvd = FC2.BytesReceived
-        Form1.bytessent = FC2.BytesSent
+        Dim stats As IPv4InterfaceStatistics = NetworkInterface.GetAllNetworkInterfaces()(lstAdapters.SelectedIndex).GetIPv4Statistics
+        Form1.bytesrecvd = stats.BytesReceived
+        Form1.bytessent = stats.BytesSent
     End Sub
 
 End Class

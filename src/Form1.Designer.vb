@@ -28,18 +28,18 @@ Partial Class Form1
         Me.NotifyIcon1 = New System.Windows.Forms.NotifyIcon(Me.components)
         Me.notifymnu = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.ShowToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.ToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem
+        Me.SettingsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.SelectConnectionToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.KeepOnTopToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.ToolStripMenuItem4 = New System.Windows.Forms.ToolStripSeparator
+        Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator
         Me.ResetCountersToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ImportStatisticsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ExportStatisticsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator
         Me.AboutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.ToolStripMenuItem5 = New System.Windows.Forms.ToolStripMenuItem
-        Me.ToolStripMenuItem3 = New System.Windows.Forms.ToolStripMenuItem
-        Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripSeparator
+        Me.CheckForUpdateToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.WebsiteToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator
         Me.ExitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.Label5 = New System.Windows.Forms.Label
         Me.lbCS = New System.Windows.Forms.Label
@@ -77,7 +77,7 @@ Partial Class Form1
         '
         'notifymnu
         '
-        Me.notifymnu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ShowToolStripMenuItem, Me.ToolStripMenuItem2, Me.ToolStripSeparator1, Me.AboutToolStripMenuItem, Me.ToolStripMenuItem5, Me.ToolStripMenuItem3, Me.ToolStripMenuItem1, Me.ExitToolStripMenuItem})
+        Me.notifymnu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ShowToolStripMenuItem, Me.SettingsToolStripMenuItem, Me.ToolStripSeparator1, Me.AboutToolStripMenuItem, Me.CheckForUpdateToolStripMenuItem, Me.WebsiteToolStripMenuItem, Me.ToolStripSeparator3, Me.ExitToolStripMenuItem})
         Me.notifymnu.Name = "notifymnu"
         Me.notifymnu.Size = New System.Drawing.Size(167, 148)
         '
@@ -87,12 +87,12 @@ Partial Class Form1
         Me.ShowToolStripMenuItem.Size = New System.Drawing.Size(166, 22)
         Me.ShowToolStripMenuItem.Text = "Show"
         '
-        'ToolStripMenuItem2
+        'SettingsToolStripMenuItem
         '
-        Me.ToolStripMenuItem2.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SelectConnectionToolStripMenuItem, Me.KeepOnTopToolStripMenuItem, Me.ToolStripMenuItem4, Me.ResetCountersToolStripMenuItem, Me.ImportStatisticsToolStripMenuItem, Me.ExportStatisticsToolStripMenuItem})
-        Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
-        Me.ToolStripMenuItem2.Size = New System.Drawing.Size(166, 22)
-        Me.ToolStripMenuItem2.Text = "Settings"
+        Me.SettingsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SelectConnectionToolStripMenuItem, Me.KeepOnTopToolStripMenuItem, Me.ToolStripSeparator2, Me.ResetCountersToolStripMenuItem, Me.ImportStatisticsToolStripMenuItem, Me.ExportStatisticsToolStripMenuItem})
+        Me.SettingsToolStripMenuItem.Name = "SettingsToolStripMenuItem"
+        Me.SettingsToolStripMenuItem.Size = New System.Drawing.Size(166, 22)
+        Me.SettingsToolStripMenuItem.Text = "Settings"
         '
         'SelectConnectionToolStripMenuItem
         '
@@ -106,10 +106,10 @@ Partial Class Form1
         Me.KeepOnTopToolStripMenuItem.Size = New System.Drawing.Size(170, 22)
         Me.KeepOnTopToolStripMenuItem.Text = "Keep on Top"
         '
-        'ToolStripMenuItem4
+        'ToolStripSeparator2
         '
-        Me.ToolStripMenuItem4.Name = "ToolStripMenuItem4"
-        Me.ToolStripMenuItem4.Size = New System.Drawing.Size(167, 6)
+        Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
+        Me.ToolStripSeparator2.Size = New System.Drawing.Size(167, 6)
         '
         'ResetCountersToolStripMenuItem
         '
@@ -140,22 +140,22 @@ Partial Class Form1
         Me.AboutToolStripMenuItem.Size = New System.Drawing.Size(166, 22)
         Me.AboutToolStripMenuItem.Text = "About"
         '
-        'ToolStripMenuItem5
+        'CheckForUpdateToolStripMenuItem
         '
-        Me.ToolStripMenuItem5.Name = "ToolStripMenuItem5"
-        Me.ToolStripMenuItem5.Size = New System.Drawing.Size(166, 22)
-        Me.ToolStripMenuItem5.Text = "Check for Update"
+        Me.CheckForUpdateToolStripMenuItem.Name = "CheckForUpdateToolStripMenuItem"
+        Me.CheckForUpdateToolStripMenuItem.Size = New System.Drawing.Size(166, 22)
+        Me.CheckForUpdateToolStripMenuItem.Text = "Check for Update"
         '
-        'ToolStripMenuItem3
+        'WebsiteToolStripMenuItem
         '
-        Me.ToolStripMenuItem3.Name = "ToolStripMenuItem3"
-        Me.ToolStripMenuItem3.Size = New System.Drawing.Size(166, 22)
-        Me.ToolStripMenuItem3.Text = "Ixtadex.com"
+        Me.WebsiteToolStripMenuItem.Name = "WebsiteToolStripMenuItem"
+        Me.WebsiteToolStripMenuItem.Size = New System.Drawing.Size(166, 22)
+        Me.WebsiteToolStripMenuItem.Text = "Ixtadex.com"
         '
-        'ToolStripMenuItem1
+        'ToolStripSeparator3
         '
-        Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
-        Me.ToolStripMenuItem1.Size = New System.Drawing.Size(163, 6)
+        Me.ToolStripSeparator3.Name = "ToolStripSeparator3"
+        Me.ToolStripSeparator3.Size = New System.Drawing.Size(163, 6)
         '
         'ExitToolStripMenuItem
         '
@@ -347,7 +347,7 @@ Partial Class Form1
     Friend WithEvents notifymnu As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents ShowToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents lbCS As System.Windows.Forms.Label
@@ -355,7 +355,7 @@ Partial Class Form1
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents lbAS As System.Windows.Forms.Label
     Friend WithEvents lbAR As System.Windows.Forms.Label
-    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SettingsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ResetCountersToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents lbCounter As System.Windows.Forms.Label
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
@@ -366,14 +366,14 @@ Partial Class Form1
     Friend WithEvents lbDateDiff As System.Windows.Forms.Label
     Friend WithEvents SelectConnectionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WebsiteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents lbmin As System.Windows.Forms.Label
     Friend WithEvents KeepOnTopToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ImportStatisticsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ExportStatisticsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
     Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
-    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CheckForUpdateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 
 End Class

@@ -207,7 +207,7 @@ FormatBytes_Error:
         Me.Focus()
     End Sub
 
-    Private Sub ToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem3.Click
+    Private Sub WebsiteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WebsiteToolStripMenuItem.Click
         Shell("explorer http://ixtadex.com")
     End Sub
 
@@ -285,7 +285,7 @@ FormatBytes_Error:
         lbAR.Text = "Received: " & FormatBytes(abytesrecvd)
     End Sub
 
-    Private Sub ToolStripMenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem5.Click
+    Private Sub CheckForUpdateToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckForUpdateToolStripMenuItem.Click
         CheckUpdate()
     End Sub
     Public Sub CheckUpdate()

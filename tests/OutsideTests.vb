@@ -39,7 +39,7 @@ Public Class OutsideTests
         End If
         SavedSettings(0, 0, Date.Now.ToString)
         Try
-            WithForm1(Sub(f, started) seen = Answering(Sub() f.ToolStripMenuItem5.PerformClick(), Sub(d) NextTick(f, 0), answers))
+            WithForm1(Sub(f, started) seen = Answering(Sub() f.CheckForUpdateToolStripMenuItem.PerformClick(), Sub(d) NextTick(f, 0), answers))
         Finally
             listener.Stop()
         End Try
@@ -83,7 +83,7 @@ Public Class OutsideTests
     <Fact>
     Public Sub TheWebsiteItemOpensTheMakersSite()
         SavedSettings(0, 0, Date.Now.ToString)
-        Assert.Equal("http://ixtadex.com", Opened(Sub() WithForm1(Sub(f, seen) f.ToolStripMenuItem3.PerformClick())))
+        Assert.Equal("http://ixtadex.com", Opened(Sub() WithForm1(Sub(f, seen) f.WebsiteToolStripMenuItem.PerformClick())))
     End Sub
 
 End Class

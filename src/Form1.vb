@@ -182,10 +182,7 @@ FormatBytes_Error:
     End Sub
 
     Private Sub ResetCountersToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResetCountersToolStripMenuItem.Click
-        Dim msgr As New MsgBoxResult
-
-        msgr = MsgBox("Are you sure you want to reset your counters?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Reset Counters")
-        If msgr = MsgBoxResult.Yes Then
+        If MsgBox("Are you sure you want to reset your counters?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Reset Counters") = MsgBoxResult.Yes Then
             ' Settings are cleared too, because a tick only writes them when a counter grows.
             My.Settings.sent = "0"
             My.Settings.recvd = "0"
@@ -317,11 +314,8 @@ FormatBytes_Error:
         oldver = CDbl(osplit(0)) + CDbl(osplit(1)) + CDbl(osplit(2)) + CDbl(osplit(3))
 
         If newver > oldver Then
-            Dim msgr As New MsgBoxResult
-
             ' Changes and URL are read after Version, in file order.
-            msgr = MsgBox("An update is available.  New version: " & strVersion & vbCrLf & updatefile.ReadElementString("Changes") & vbCrLf & vbCrLf & "Would you like to update?", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "Update available")
-            If msgr = MsgBoxResult.Yes Then
+            If MsgBox("An update is available.  New version: " & strVersion & vbCrLf & updatefile.ReadElementString("Changes") & vbCrLf & vbCrLf & "Would you like to update?", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "Update available") = MsgBoxResult.Yes Then
                 Dim updateUri As Uri = Nothing
                 ' The link is opened only if it is an absolute http or https URI.
                 If Uri.TryCreate(updatefile.ReadElementString("URL"), UriKind.Absolute, updateUri) AndAlso (updateUri.Scheme = Uri.UriSchemeHttp OrElse updateUri.Scheme = Uri.UriSchemeHttps) Then

@@ -109,8 +109,8 @@ FormatBytes_Error:
         ' An empty reset date means first run. It sets the default position, the start date and
         ' zeroed totals.
         If My.Settings.reset = "" Then
-            My.Settings.xloc = "10"
-            My.Settings.yloc = "10"
+            My.Settings.xloc = 10
+            My.Settings.yloc = 10
             My.Settings.reset = Date.Now
             abytesrecvd = 0
             abytessent = 0
@@ -184,8 +184,8 @@ FormatBytes_Error:
     Private Sub ResetCountersToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResetCountersToolStripMenuItem.Click
         If MsgBox("Are you sure you want to reset your counters?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Reset Counters") = MsgBoxResult.Yes Then
             ' Settings are cleared too, because a tick only writes them when a counter grows.
-            My.Settings.sent = "0"
-            My.Settings.recvd = "0"
+            My.Settings.sent = 0
+            My.Settings.recvd = 0
             My.Settings.reset = Date.Now
             abytesrecvd = 0
             abytessent = 0
@@ -306,8 +306,8 @@ FormatBytes_Error:
         usplit(1) = usplit(1) * (256 ^ 2)
         usplit(2) = usplit(2) * (256 ^ 1)
 
-        osplit(0) = osplit(0) * ((256 ^ 3))
-        osplit(1) = osplit(1) * ((256 ^ 2))
+        osplit(0) = osplit(0) * (256 ^ 3)
+        osplit(1) = osplit(1) * (256 ^ 2)
         osplit(2) = osplit(2) * (256 ^ 1)
 
         newver = CDbl(usplit(0)) + CDbl(usplit(1)) + CDbl(usplit(2)) + CDbl(usplit(3))
@@ -333,7 +333,7 @@ CheckUpdate_Error:
         Dim errNumber As Integer = Err.Number
         MsgBox(Err.Description)
         ' Error number 5 also gets a connection hint after the raw description.
-        If errNumber = "5" Then
+        If errNumber = 5 Then
             MsgBox("Check your connection or firewall")
         End If
         updatefile.Close()

@@ -3,7 +3,7 @@ Imports System.Net
 Imports System.Net.Sockets
 
 ''' <summary>
-''' Issue "Check for Update and the website menu item": through the stand-ins in stubs/, the update
+''' Check for Update and the website menu item, through the stand-ins in stubs/, the update
 ''' server that http_proxy points at and the explorer on PATH that logs what it is asked to open.
 ''' </summary>
 Public Class OutsideTests

@@ -1,6 +1,6 @@
 Imports System.Net.NetworkInformation
 
-''' <summary>Issue "Build, start and keep the totals": start, monitoring, adapter choice, About.</summary>
+''' <summary>Start, monitoring, adapter choice, About.</summary>
 Public Class StartTests
 
     <Fact>

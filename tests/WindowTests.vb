@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-''' <summary>Issue "The window and tray jobs work under Mono".</summary>
+''' <summary>The window and tray jobs: hide to tray, tray click, keep on top, reset, export and import, Exit.</summary>
 Public Class WindowTests
 
     <Fact>
